@@ -296,7 +296,7 @@ Partial Friend Class MainForm
     ''' The scroll value is shown offset by 7, so 7 shows 0 and 0 shows -7. Str adds a leading space
     ''' to non-negative numbers, for example " 0". Indexes other than 0 and 1 are ignored.
     ''' </summary>
-    Private Sub HScroll8_Change(ByRef Index As Integer, ByVal iValue As Integer)
+    Friend Sub HScroll8_Change(ByRef Index As Integer, ByVal iValue As Integer)
         Select Case Index
             Case 0
                 Me.Label8(8).Text = Str(iValue - 7)

@@ -161,7 +161,7 @@ Partial Class MainForm
 		End If
 	End Sub
 	
-	Private Sub HScroll1_Change(ByRef Index As Integer, ByVal iValue As Integer)
+	Friend Sub HScroll1_Change(ByRef Index As Integer, ByVal iValue As Integer)
 		Select Case Index
 			Case 0, 1, 2, 3
 				' Bars 0 to 3 show their value offset by 3. For example, a value of 0 shows -3 and

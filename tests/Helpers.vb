@@ -1,0 +1,40 @@
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+Friend Module Helpers
+	' Opens the main window as the program does, with the printers named in sPrinters.
+	Friend Function Start(ByVal sPrinters As String) As MainForm
+		Environment.SetEnvironmentVariable("PRINTERS", sPrinters)
+		Answer("OK", Sub() My.MyProject.Forms.MainForm = Nothing)
+		My.MyProject.Forms.MainForm.Show()
+		Application.DoEvents()
+		Return My.MyProject.Forms.MainForm
+	End Function
+
+	' Runs oCall, answering every message box or dialog it opens with the button sButton; returns their texts.
+	Friend Function Answer(ByVal sButton As String, ByVal oCall As Action) As String
+		Dim sSeen As String = ""
+		Using oTimer As New Timer With {.Interval = 50, .Enabled = True}
+			AddHandler oTimer.Tick, Sub()
+										For Each oForm In Application.OpenForms.OfType(Of Form).Where(Function(f) f.Modal).ToArray()
+											Dim oText = oForm.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+											sSeen &= If(oText Is Nothing, oForm.Text, oText.GetValue(oForm)) & vbLf
+											Dim oButton = oForm.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text = sButton)
+											If oButton Is Nothing Then oForm.Close() Else oButton.PerformClick()
+										Next
+									End Sub
+			oCall()
+		End Using
+		Return sSeen
+	End Function
+
+	' Sends the values oSetA puts into the controls, moves them with oSetB, then shows the printer's values again.
+	Friend Sub RoundTrip(ByVal oSend As Button, ByVal oShow As Button, ByVal oSetA As Action, ByVal oSetB As Action, ByVal oRead As Func(Of String))
+		oSetA()
+		Dim sA As String = oRead()
+		Assert.Equal("プリンターの設定を変更します。" & vbLf, Answer("OK", AddressOf oSend.PerformClick))
+		oSetB()
+		Assert.NotEqual(sA, oRead())
+		Assert.Equal("プリンターの設定を表示します。" & vbLf, Answer("OK", AddressOf oShow.PerformClick))
+		Assert.Equal(sA, oRead())
+	End Sub
+End Module
