@@ -42,13 +42,13 @@ Partial Class MainForm
 		Dim P(9) As TabPage
 		Dim oOption() As RadioButton
 		Text = "ステータスモニター"
-		ClientSize = New Size(576, 428)
-		SSTab1 = Add(New TabControl With {.Height = 380, .Multiline = True}, Me, 8, 8, , 560)
+		ClientSize = New Size(660, 428)
+		SSTab1 = Add(New TabControl With {.Height = 380}, Me, 8, 8, , 644)
 		For i = 0 To 9
 			P(i) = New TabPage(Split("ステータス 印刷条件 再転写 カード補正 設定1 設定2 メンテナンス プリンター選択 印刷位置 設定3")(i))
 			SSTab1.TabPages.Add(P(i))
 		Next
-		CmdMin = Add(New Button, Me, 478, 396, "最小化")
+		CmdMin = Add(New Button, Me, 562, 396, "最小化")
 		Timer1 = New Timer
 		Timer2 = New Timer
 		AddHandler Load, AddressOf MainForm_Load
@@ -107,8 +107,8 @@ Partial Class MainForm
 		_Opt1_10_0 = oOption(0)
 		_Opt1_10_1 = oOption(1)
 
-		Check2_0 = Add(New CheckBox, P(2), 10, 44, "温度を調整する", 200)
-		Check2_1 = Add(New CheckBox, P(2), 10, 114, "速度を調整する", 200)
+		Check2_0 = Add(New CheckBox With {.Checked = True}, P(2), 10, 44, "温度を調整する", 200)
+		Check2_1 = Add(New CheckBox With {.Checked = True}, P(2), 10, 114, "速度を調整する", 200)
 		_HScroll2_2 = Add(New HScrollBar With {.LargeChange = 1, .Maximum = 10}, P(2), 10, 74, , 200)
 		_HScroll2_3 = Add(New HScrollBar With {.LargeChange = 1, .Maximum = 10}, P(2), 10, 144, , 200)
 		_Label2_1_18 = Add(New Label, P(2), 270, 74, , 40)
