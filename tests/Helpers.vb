@@ -6,7 +6,11 @@ Friend Module Helpers
 		Environment.SetEnvironmentVariable("PRINTERS", sPrinters)
 		Answer("OK", Sub() My.MyProject.Forms.MainForm = Nothing)
 		My.MyProject.Forms.MainForm.Show()
-		Application.DoEvents()
+		My.MyProject.Forms.MainForm.Activate()
+		For i = 1 To 20
+			Application.DoEvents()
+			Threading.Thread.Sleep(10)
+		Next
 		Return My.MyProject.Forms.MainForm
 	End Function
 
