@@ -1,8 +1,8 @@
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 Friend Module Helpers
-	' Opens the main window as the program does, with the printers named in sPrinters.
-	Friend Function Start(ByVal sPrinters As String) As MainForm
+	' Opens the main window as the program does, with the printers named in sPrinters, on tab iTab.
+	Friend Function Start(ByVal sPrinters As String, Optional ByVal iTab As Integer = 0) As MainForm
 		Environment.SetEnvironmentVariable("PRINTERS", sPrinters)
 		Answer("OK", Sub() My.MyProject.Forms.MainForm = Nothing)
 		My.MyProject.Forms.MainForm.Show()
@@ -11,6 +11,7 @@ Friend Module Helpers
 			Application.DoEvents()
 			Threading.Thread.Sleep(10)
 		Next
+		My.MyProject.Forms.MainForm.SSTab1.SelectedIndex = iTab
 		Return My.MyProject.Forms.MainForm
 	End Function
 

@@ -1,13 +1,7 @@
 Public Class MaintenanceTests
-	Private Function Open(ByVal sPrinters As String) As MainForm
-		Dim oForm = Start(sPrinters)
-		oForm.SSTab1.SelectedIndex = 6
-		Return oForm
-	End Function
-
 	<Fact>
 	Public Sub RoundTripOfOptionsAndBar()
-		Dim oForm = Open("USB001")
+		Dim oForm = Start("USB001", 6)
 		RoundTrip(oForm._Cmd6_4, oForm._Cmd6_5,
 			Sub()
 				oForm._Opt6_3_1.Checked = True
@@ -24,7 +18,7 @@ Public Class MaintenanceTests
 
 	<Fact>
 	Public Sub TestPrintsUseUpRibbonThenFail()
-		Dim oForm = Open("USBPRINT")
+		Dim oForm = Start("USBPRINT", 6)
 		oForm.Combo6_2.SelectedIndex = 2
 		For i = 1 To 10
 			Assert.Equal("テスト印刷を開始します。" & vbLf, Answer("OK", AddressOf oForm._Cmd6_0.PerformClick))
@@ -36,7 +30,7 @@ Public Class MaintenanceTests
 
 	<Fact>
 	Public Sub DownloadSetsVersionOnlyFromAFileWithContent()
-		Dim oForm = Open("USBDOWNLOAD")
+		Dim oForm = Start("USBDOWNLOAD", 6)
 		Dim sFile As String = IO.Path.GetTempFileName()
 		IO.File.WriteAllText(sFile, "2.50" & vbLf & "body")
 		oForm.Combo6_1.Text = sFile
@@ -49,7 +43,7 @@ Public Class MaintenanceTests
 
 	<Fact>
 	Public Sub AdminFormStoresThePassword()
-		Open("USB001")
+		Start("USB001")
 		Using oAdmin As New AdminForm
 			oAdmin.Show()
 			oAdmin.Text1.Text = "secret"

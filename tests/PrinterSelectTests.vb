@@ -1,13 +1,7 @@
 Public Class PrinterSelectTests
-	Private Function Open(ByVal sPrinters As String) As MainForm
-		Dim oForm = Start(sPrinters)
-		oForm.SSTab1.SelectedIndex = 7
-		Return oForm
-	End Function
-
 	<Fact>
 	Public Sub Combo7_1SelectsAndSearchFindsNone()
-		Dim oForm = Open("USB001;LAN001")
+		Dim oForm = Start("USB001;LAN001", 7)
 		oForm.Combo7_1.SelectedIndex = 1
 		Assert.Equal(1, giPrtNo)
 		Assert.Equal(1, oForm.Combo0.SelectedIndex)
@@ -18,7 +12,7 @@ Public Class PrinterSelectTests
 
 	<Fact>
 	Public Sub OptionsEnableTheirControls()
-		Dim oForm = Open("USB001;LAN001")
+		Dim oForm = Start("USB001;LAN001", 7)
 		oForm.Option7_2(1).Checked = True
 		Assert.True(oForm.Text7_1.Enabled)
 		oForm.Option7_2(0).Checked = True
@@ -37,7 +31,7 @@ Public Class PrinterSelectTests
 
 	<Fact>
 	Public Sub IPSecButtonOpensNothingOnLan()
-		Dim oForm = Open("LAN001")
+		Dim oForm = Start("LAN001", 7)
 		oForm.Option7_3(1).Checked = True
 		oForm.Option7_4(1).Checked = True
 		Assert.Equal("", Answer("OK", AddressOf oForm.Command7_2.PerformClick))
@@ -45,7 +39,7 @@ Public Class PrinterSelectTests
 
 	<Fact>
 	Public Sub IPv6AddressSetThenShown()
-		Open("USB001")
+		Start("USB001")
 		Using oSet As New IPv6SetForm
 			oSet.Show()
 			oSet.Text1.Text = "fe80::1"
@@ -59,17 +53,17 @@ Public Class PrinterSelectTests
 
 	<Fact>
 	Public Sub SyncTimeShowsPrinterTimeOrFails()
-		Dim oForm = Open("USB001")
+		Dim oForm = Start("USB001", 7)
 		Dim sSeen As String = Answer("OK", AddressOf oForm.Command7_3.PerformClick)
 		Assert.Equal(Today, CDate(gsInfo(9)).Date)
 		Assert.Contains(gsInfo(9), sSeen)
-		oForm = Open("")
+		oForm = Start("", 7)
 		Assert.Equal("時刻合わせに失敗しました。" & vbLf, Answer("OK", AddressOf oForm.Command7_3.PerformClick))
 	End Sub
 
 	<Fact>
 	Public Sub RoundTripOfNetworkSettings()
-		Dim oForm = Open("USB001")
+		Dim oForm = Start("USB001", 7)
 		RoundTrip(oForm.Cmd7(0), oForm.Cmd7(1),
 			Sub()
 				oForm.Option7_2(1).Checked = True

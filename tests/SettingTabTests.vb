@@ -1,13 +1,7 @@
 Public Class SettingTabTests
-	Private Function Open(ByVal iTab As Integer) As MainForm
-		Dim oForm = Start("USB001")
-		oForm.SSTab1.SelectedIndex = iTab
-		Return oForm
-	End Function
-
 	<Fact>
 	Public Sub Tab1RoundTripShowsValuesBesideBars()
-		Dim oForm = Open(1)
+		Dim oForm = Start("USB001", 1)
 		RoundTrip(oForm.Cmd1(0), oForm.Cmd1(1),
 			Sub()
 				For i = 0 To 6 : oForm.HScroll1(i).Value = i : Next
@@ -23,7 +17,7 @@ Public Class SettingTabTests
 
 	<Fact>
 	Public Sub Tab2RoundTripStepsWithinRangeAndChecksEnable()
-		Dim oForm = Open(2)
+		Dim oForm = Start("USB001", 2)
 		RoundTrip(oForm.Cmd2(0), oForm.Cmd2(1),
 			Sub()
 				oForm.Combo2(1).SelectedIndex = 2
@@ -52,7 +46,7 @@ Public Class SettingTabTests
 
 	<Fact>
 	Public Sub Tab3RoundTripTogglesCellsOnlyWhenIndividual()
-		Dim oForm = Open(3)
+		Dim oForm = Start("USB001", 3)
 		RoundTrip(oForm.Cmd3(0), oForm.Cmd3(1),
 			Sub()
 				oForm.Opt3_1(1).Checked = True
@@ -70,7 +64,7 @@ Public Class SettingTabTests
 
 	<Fact>
 	Public Sub Tab4And5RoundTripTexts()
-		Dim oForm = Open(4)
+		Dim oForm = Start("USB001", 4)
 		RoundTrip(oForm.Cmd4(0), oForm.Cmd4(1),
 			Sub() oForm.Text4(2).Text = "abc", Sub() oForm.Text4(2).Text = "", Function() oForm.Text4(2).Text)
 		oForm.SSTab1.SelectedIndex = 5
@@ -80,7 +74,7 @@ Public Class SettingTabTests
 
 	<Fact>
 	Public Sub Tab8RoundTripShowsOffsetValues()
-		Dim oForm = Open(8)
+		Dim oForm = Start("USB001", 8)
 		RoundTrip(oForm.Cmd8(0), oForm.Cmd8(1),
 			Sub()
 				oForm.HScroll8(0).Value = 14
@@ -94,7 +88,7 @@ Public Class SettingTabTests
 
 	<Fact>
 	Public Sub Tab9RoundTripEnablesTextForSecondOption()
-		Dim oForm = Open(9)
+		Dim oForm = Start("USB001", 9)
 		RoundTrip(oForm.Cmd9(0), oForm.Cmd9(1),
 			Sub()
 				oForm.Opt9(1).Checked = True
