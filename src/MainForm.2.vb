@@ -275,6 +275,7 @@ Partial Friend Class MainForm
 
         If giPrtMax = 0 Then
             MsgBox("プリンターが接続されていません。", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "CX-7650ステータスモニター")
+            Exit Sub
         End If
         ' The interface value picks the window: 0 opens the IPv6 set form, any other value opens
         ' the get form.

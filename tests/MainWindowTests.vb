@@ -20,7 +20,7 @@ Public Class MainWindowTests
 	Public Sub NoPrinterIsGreyAndEveryButtonSaysSo()
 		Dim oForm = Start("")
 		Assert.Equal(Color.Gray.ToArgb(), Pixel(oForm._Pic0_1, 16, 16))
-		Dim oButtons As New List(Of Button) From {oForm.Cmd0_1, oForm._Cmd6_0, oForm._Cmd6_2, oForm._Cmd6_4, oForm._Cmd6_5}
+		Dim oButtons As New List(Of Button) From {oForm.Cmd0_1, oForm._Cmd6_0, oForm._Cmd6_2, oForm._Cmd6_4, oForm._Cmd6_5, oForm.Command7_4}
 		For Each oArray In {oForm.Cmd1, oForm.Cmd2, oForm.Cmd3, oForm.Cmd4, oForm.Cmd5, oForm.Cmd7, oForm.Cmd8, oForm.Cmd9}
 			oButtons.AddRange({oArray(0), oArray(1)})
 		Next
