@@ -6,7 +6,8 @@ Friend Module Helpers
 		Environment.SetEnvironmentVariable("PRINTERS", sPrinters)
 		Answer("OK", Sub() My.MyProject.Forms.MainForm = Nothing)
 		My.MyProject.Forms.MainForm.Show()
-		My.MyProject.Forms.MainForm.Activate()
+		' Xvfb has no window manager to activate the shown window, so raise Activated as one would.
+		GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(My.MyProject.Forms.MainForm, {EventArgs.Empty})
 		For i = 1 To 20
 			Application.DoEvents()
 			Threading.Thread.Sleep(10)
@@ -18,13 +19,14 @@ Friend Module Helpers
 	' Runs oCall, answering every message box or dialog it opens with the button sButton; returns their texts.
 	Friend Function Answer(ByVal sButton As String, ByVal oCall As Action) As String
 		Dim sSeen As String = ""
+		Dim oDone As New HashSet(Of Form)
 		Using oTimer As New Timer With {.Interval = 50, .Enabled = True}
 			AddHandler oTimer.Tick, Sub()
-										For Each oForm In Application.OpenForms.OfType(Of Form).Where(Function(f) f.Modal).ToArray()
+										For Each oForm In Application.OpenForms.OfType(Of Form).Where(Function(f) f.Modal AndAlso oDone.Add(f)).ToArray()
 											Dim oText = oForm.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
 											sSeen &= If(oText Is Nothing, oForm.Text, oText.GetValue(oForm)) & vbLf
 											Dim oButton = oForm.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text = sButton)
-											If oButton Is Nothing Then oForm.Close() Else oButton.PerformClick()
+											If oButton Is Nothing Then oForm.Close() Else oForm.BeginInvoke(New Action(AddressOf oButton.PerformClick))
 										Next
 									End Sub
 			oCall()
