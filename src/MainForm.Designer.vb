@@ -16,7 +16,7 @@ Partial Class MainForm
 	Public Sub New()
 		bInitializing = True
 		InitializeComponent()
-		Form_Initialize_Renamed()
+		MainForm_Initialize()
 	End Sub
 
 	' Places a control on its parent and returns it.

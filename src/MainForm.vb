@@ -48,7 +48,7 @@ Partial Class MainForm
 	Friend WithEvents Check2_0 As System.Windows.Forms.CheckBox
 	Friend WithEvents Check2_1 As System.Windows.Forms.CheckBox
 #End Region 
-	Private Sub Form_Initialize_Renamed()
+	Private Sub MainForm_Initialize()
 		StatusMonitor.Main.MainForm_Initialize_Sub()
 	End Sub
 	
