@@ -21,8 +21,7 @@ Partial Friend Class MainForm
     Dim bInitializing As Boolean
     ''' <summary>
     ''' Every tab button handler first refuses to act while giPrtMax is 0, then asks for
-    ''' confirmation. MsgBoxStyle.OkOnly is 0, so the dialog shows only OK and Cancel. A result
-    ''' other than 1 (OK) leaves the empty branch and changes nothing.
+    ''' confirmation, and changes nothing unless OK is chosen.
     ''' </summary>
     Private Sub Cmd4_Click(ByVal Sender As System.Object, ByVal Events As System.EventArgs)
         Dim Index As Integer
@@ -36,15 +35,13 @@ Partial Friend Class MainForm
         ' settings.
         Index = Cmd4.GetIndex(Sender)
         If Index = 0 Then
-            Ret = MsgBox("プリンターの設定を変更します。", MsgBoxStyle.OkCancel + MsgBoxStyle.Question + MsgBoxStyle.OkOnly, "CX-7650ステータスモニター")
-            If Ret <> 1 Then
-            Else
+            Ret = MsgBox("プリンターの設定を変更します。", MsgBoxStyle.OkCancel + MsgBoxStyle.Question, "CX-7650ステータスモニター")
+            If Ret = MsgBoxResult.Ok Then
                 Call Tab4_Cmd4_Click()
             End If
         Else
-            Ret = MsgBox("プリンターの設定を表示します。", MsgBoxStyle.OkCancel + MsgBoxStyle.Question + MsgBoxStyle.OkOnly, "CX-7650ステータスモニター")
-            If Ret <> 1 Then
-            Else
+            Ret = MsgBox("プリンターの設定を表示します。", MsgBoxStyle.OkCancel + MsgBoxStyle.Question, "CX-7650ステータスモニター")
+            If Ret = MsgBoxResult.Ok Then
                 ' The inquiry, status and information are read again before the tab is drawn, so
                 ' the display reflects the printer rather than earlier values.
                 Call GetPrinterInquiry()
@@ -59,8 +56,7 @@ Partial Friend Class MainForm
     End Sub
     Private Sub Cmd5_Click(ByVal Sender As System.Object, ByVal Events As System.EventArgs)
         Dim Index As Integer
-        ' MsgBox returns a MsgBoxResult. With Option Strict Off it converts implicitly to Short,
-        ' and OK still compares as 1.
+        ' MsgBox returns a MsgBoxResult. With Option Strict Off it converts implicitly to Short.
         Dim Ret As Short
 
         If giPrtMax = 0 Then
@@ -69,15 +65,13 @@ Partial Friend Class MainForm
         End If
         Index = Cmd5.GetIndex(Sender)
         If Index = 0 Then
-            Ret = MsgBox("プリンターの設定を変更します。", MsgBoxStyle.OkCancel + MsgBoxStyle.Question + MsgBoxStyle.OkOnly, "CX-7650ステータスモニター")
-            If Ret <> 1 Then
-            Else
+            Ret = MsgBox("プリンターの設定を変更します。", MsgBoxStyle.OkCancel + MsgBoxStyle.Question, "CX-7650ステータスモニター")
+            If Ret = MsgBoxResult.Ok Then
                 Call Tab5_Cmd5_Click()
             End If
         Else
-            Ret = MsgBox("プリンターの設定を表示します。", MsgBoxStyle.OkCancel + MsgBoxStyle.Question + MsgBoxStyle.OkOnly, "CX-7650ステータスモニター")
-            If Ret <> 1 Then
-            Else
+            Ret = MsgBox("プリンターの設定を表示します。", MsgBoxStyle.OkCancel + MsgBoxStyle.Question, "CX-7650ステータスモニター")
+            If Ret = MsgBoxResult.Ok Then
                 Call Tab5_Draw()
             End If
         End If
@@ -89,9 +83,8 @@ Partial Friend Class MainForm
             MsgBox("プリンターが接続されていません。", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "CX-7650ステータスモニター")
             Exit Sub
         End If
-        Ret = MsgBox("プリンターの設定を変更します。", MsgBoxStyle.OkCancel + MsgBoxStyle.Question + MsgBoxStyle.OkOnly, "CX-7650ステータスモニター")
-        If Ret <> 1 Then
-        Else
+        Ret = MsgBox("プリンターの設定を変更します。", MsgBoxStyle.OkCancel + MsgBoxStyle.Question, "CX-7650ステータスモニター")
+        If Ret = MsgBoxResult.Ok Then
             Call Tab6_Cmd6_4_Click()
         End If
     End Sub
@@ -102,9 +95,8 @@ Partial Friend Class MainForm
             MsgBox("プリンターが接続されていません。", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "CX-7650ステータスモニター")
             Exit Sub
         End If
-        Ret = MsgBox("プリンターの設定を表示します。", MsgBoxStyle.OkCancel + MsgBoxStyle.Question + MsgBoxStyle.OkOnly, "CX-7650ステータスモニター")
-        If Ret <> 1 Then
-        Else
+        Ret = MsgBox("プリンターの設定を表示します。", MsgBoxStyle.OkCancel + MsgBoxStyle.Question, "CX-7650ステータスモニター")
+        If Ret = MsgBoxResult.Ok Then
             ' Only the information is reread here; the inquiry and status are not refreshed before
             ' Tab6_Draw.
             Call GetPrinterInfomation()
@@ -119,9 +111,8 @@ Partial Friend Class MainForm
             MsgBox("プリンターが接続されていません。", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "CX-7650ステータスモニター")
             Exit Sub
         End If
-        Ret = MsgBox("テスト印刷を開始します。", MsgBoxStyle.OkCancel + MsgBoxStyle.Question + MsgBoxStyle.OkOnly, "CX-7650ステータスモニター")
-        If Ret <> 1 Then
-        Else
+        Ret = MsgBox("テスト印刷を開始します。", MsgBoxStyle.OkCancel + MsgBoxStyle.Question, "CX-7650ステータスモニター")
+        If Ret = MsgBoxResult.Ok Then
             Call Tab6_Cmd6_TestPrint_Click()
 
         End If
@@ -140,9 +131,8 @@ Partial Friend Class MainForm
             MsgBox("プリンターが接続されていません。", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "CX-7650ステータスモニター")
             Exit Sub
         End If
-        Ret = MsgBox("ファームウェアをダウンロードします。", MsgBoxStyle.OkCancel + MsgBoxStyle.Question + MsgBoxStyle.OkOnly, "CX-7650ステータスモニター")
-        If Ret <> 1 Then
-        Else
+        Ret = MsgBox("ファームウェアをダウンロードします。", MsgBoxStyle.OkCancel + MsgBoxStyle.Question, "CX-7650ステータスモニター")
+        If Ret = MsgBoxResult.Ok Then
             Call Tab6_Cmd6_Download_Click()
 
         End If
@@ -170,15 +160,13 @@ Partial Friend Class MainForm
         End If
         Index = Me.Cmd7.GetIndex(Sender)
         If Index = 0 Then
-            Ret = MsgBox("プリンターの設定を変更します。", MsgBoxStyle.OkCancel + MsgBoxStyle.Question + MsgBoxStyle.OkOnly, "CX-7650ステータスモニター")
-            If Ret <> 1 Then
-            Else
+            Ret = MsgBox("プリンターの設定を変更します。", MsgBoxStyle.OkCancel + MsgBoxStyle.Question, "CX-7650ステータスモニター")
+            If Ret = MsgBoxResult.Ok Then
                 Call Tab7_Cmd7_Click()
             End If
         Else
-            Ret = MsgBox("プリンターの設定を表示します。", MsgBoxStyle.OkCancel + MsgBoxStyle.Question + MsgBoxStyle.OkOnly, "CX-7650ステータスモニター")
-            If Ret <> 1 Then
-            Else
+            Ret = MsgBox("プリンターの設定を表示します。", MsgBoxStyle.OkCancel + MsgBoxStyle.Question, "CX-7650ステータスモニター")
+            If Ret = MsgBoxResult.Ok Then
                 Call GetPrinterInquiry()
 
                 Call GetPrinterStatus(giResult, giStatus)
@@ -315,16 +303,14 @@ Partial Friend Class MainForm
         End If
         Index = Me.Cmd8.GetIndex(Sender)
         If Index = 0 Then
-            Ret = MsgBox("プリンターの設定を変更します。", MsgBoxStyle.OkCancel + MsgBoxStyle.Question + MsgBoxStyle.OkOnly, "CX-7650ステータスモニター")
-            If Ret <> 1 Then
-            Else
+            Ret = MsgBox("プリンターの設定を変更します。", MsgBoxStyle.OkCancel + MsgBoxStyle.Question, "CX-7650ステータスモニター")
+            If Ret = MsgBoxResult.Ok Then
                 Call Tab8_Cmd8_Click()
 
             End If
         Else
-            Ret = MsgBox("プリンターの設定を表示します。", MsgBoxStyle.OkCancel + MsgBoxStyle.Question + MsgBoxStyle.OkOnly, "CX-7650ステータスモニター")
-            If Ret <> 1 Then
-            Else
+            Ret = MsgBox("プリンターの設定を表示します。", MsgBoxStyle.OkCancel + MsgBoxStyle.Question, "CX-7650ステータスモニター")
+            If Ret = MsgBoxResult.Ok Then
                 Call GetPrinterInquiry()
 
                 Call GetPrinterStatus(giResult, giStatus)
@@ -354,9 +340,8 @@ Partial Friend Class MainForm
         End If
         Index = Me.Cmd9.GetIndex(Sender)
         If Index = 0 Then
-            Ret = MsgBox("プリンターの設定を変更します。", MsgBoxStyle.OkCancel + MsgBoxStyle.Question + MsgBoxStyle.OkOnly, "CX-7650ステータスモニター")
-            If Ret <> 1 Then
-            Else
+            Ret = MsgBox("プリンターの設定を変更します。", MsgBoxStyle.OkCancel + MsgBoxStyle.Question, "CX-7650ステータスモニター")
+            If Ret = MsgBoxResult.Ok Then
                 Call Tab9_Cmd9_Click()
                 ' Unlike the other tabs, a change here is followed by rereading the information
                 ' and redrawing, so the tab shows the values after the change.
@@ -364,9 +349,8 @@ Partial Friend Class MainForm
                 Call Tab9_Draw()
             End If
         Else
-            Ret = MsgBox("プリンターの設定を表示します。", MsgBoxStyle.OkCancel + MsgBoxStyle.Question + MsgBoxStyle.OkOnly, "CX-7650ステータスモニター")
-            If Ret <> 1 Then
-            Else
+            Ret = MsgBox("プリンターの設定を表示します。", MsgBoxStyle.OkCancel + MsgBoxStyle.Question, "CX-7650ステータスモニター")
+            If Ret = MsgBoxResult.Ok Then
                 Call GetPrinterInquiry()
 
                 Call GetPrinterStatus(giResult, giStatus)
