@@ -250,7 +250,6 @@ Partial Friend Class MainForm
                 Exit Sub
             End If
             Call VB6.ShowForm(IPSecForm, 1, Me)
-        Else
         End If
 
     End Sub
