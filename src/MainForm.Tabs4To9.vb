@@ -232,10 +232,7 @@ Partial Friend Class MainForm
 
     End Sub
     Private Sub Option7_4_CheckedChanged(ByVal Sender As System.Object, ByVal Events As System.EventArgs)
-        Dim Index As Integer
-
         If Not Sender.Checked Then Exit Sub
-        Index = Me.Option7_4.GetIndex(Sender)
 
         Call PrinterSelect_IPSec_Type()
 
